@@ -91,9 +91,8 @@ Public Class Form1
         End If
 
 
-        ' The count includes the task being edited, so an unregistered copy that already has three
-        ' tasks cannot save edits either.
-        If ListView1.Items.Count >= 3 And regsoft = False Then
+        ' Unregistered copies may add at most three tasks; saving an edit (id is not 0) adds none.
+        If id = 0 And ListView1.Items.Count >= 3 And regsoft = False Then
             MsgBox("对不起，未注册用户只能增加三个任务")
             Exit Sub
         End If
@@ -273,12 +272,12 @@ Public Class Form1
             Sqlite.Close()
             ListView1.Items(i).SubItems(6).Text = DateTime.Now
         Catch ex As Exception
-            ' On failure only the database row is updated. The list keeps the old lasttime, so the
-            ' task counts as due again on the next tick.
+            ListView1.Items(i).SubItems(5).Text = "失败"
             Dim Sqlite As New SQLite
             Sqlite.RunDelOrInsSQL("update config set lasttime='" & DateTime.Now & "',addresult='失败' where id=" + ListView1.Items(i).Text)
             Sqlite.Dispose()
             Sqlite.Close()
+            ListView1.Items(i).SubItems(6).Text = DateTime.Now
 
 
         End Try
