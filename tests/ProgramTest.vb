@@ -63,6 +63,19 @@ Public MustInherit Class ProgramTest
         Return text
     End Function
 
+    ''' <summary>The list's row as it shows: ID, addname, PageUrl, addpath, addcycles, addresult, lasttime.</summary>
+    Protected Shared Function Task(ByVal main As Form1, ByVal row As Integer) As String()
+        Return main.ListView1.Items(row).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray()
+    End Function
+
+    ''' <summary>Lets the program handle its messages until the condition holds or the time is up.</summary>
+    Protected Shared Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal milliseconds As Integer)
+        Dim waited As Stopwatch = Stopwatch.StartNew()
+        While Not condition() AndAlso waited.ElapsedMilliseconds < milliseconds
+            Application.DoEvents()
+        End While
+    End Sub
+
     ''' <summary>Raises a component's event through its own On... method, as the user's action does.</summary>
     Protected Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})

@@ -1,5 +1,3 @@
-Imports System.IO
-
 Public Class StartTests
     Inherits ProgramTest
 
@@ -9,8 +7,7 @@ Public Class StartTests
         Dim id As String = Rows("select ID from config")(0)(0).ToString()
         Dim main As Form1 = Start()
         Assert.Equal("网页定时生成器V1.1 [试用版]", main.Text)
-        Assert.Equal({id, "a.html", "http://127.0.0.1/a", folder, "120", "未生成", #12/15/2026 10:00:00 AM#.ToString()},
-                     main.ListView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+        Assert.Equal({id, "a.html", "http://127.0.0.1/a", folder, "120", "未生成", #12/15/2026 10:00:00 AM#.ToString()}, Task(main, 0))
     End Sub
 
     <Fact>

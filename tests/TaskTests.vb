@@ -4,10 +4,6 @@ Imports System.Text
 Public Class TaskTests
     Inherits ProgramTest
 
-    Private Shared Function Task(ByVal main As Form1, ByVal row As Integer) As String()
-        Return main.ListView1.Items(row).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray()
-    End Function
-
     <Fact>
     Public Sub SaveAddsTask()
         Dim main As Form1 = Start()
@@ -92,10 +88,7 @@ Public Class TaskTests
         AddTask("page.html", Serve(Encoding.Default.GetBytes("<p>网页</p>")), folder, due)
         AddTask("none.html", "http://127.0.0.1:1/page", folder, due)
         Dim main As Form1 = Start()
-        Dim waited As Stopwatch = Stopwatch.StartNew()
-        While Task(main, 1)(5) = "未生成" AndAlso waited.ElapsedMilliseconds < 10000
-            Application.DoEvents()
-        End While
+        WaitFor(Function() Task(main, 1)(5) <> "未生成", 10000)
         Assert.Equal(Encoding.GetEncoding("gb2312").GetBytes("<p>网页</p>"), File.ReadAllBytes(Path.Combine(folder, "page.html")))
         Dim stored As DataView = Rows("select addresult, lasttime from config order by ID")
         For Each row In {0, 1}
@@ -110,10 +103,7 @@ Public Class TaskTests
     Public Sub TrayIconRestoresTheMinimizedWindow()
         Dim main As Form1 = Start()
         main.WindowState = FormWindowState.Minimized
-        Dim waited As Stopwatch = Stopwatch.StartNew()
-        While main.ShowInTaskbar AndAlso waited.ElapsedMilliseconds < 3000
-            Application.DoEvents()
-        End While
+        WaitFor(Function() Not main.ShowInTaskbar, 3000)
         Assert.False(main.ShowInTaskbar)
         Raise(main.NotifyIcon1, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
         Assert.Equal(FormWindowState.Normal, main.WindowState)
