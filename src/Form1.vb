@@ -176,7 +176,7 @@ Public Class Form1
                     Catch ex As Exception
                         File.SetAttributes(path, FileAttributes.Normal)
                         My.Computer.FileSystem.RenameFile(path, "tmp.tmp")
-                        My.Computer.FileSystem.MoveFile(path, "C:\Windows\temp\tmp.tmp")
+                        My.Computer.FileSystem.MoveFile(ListView1.SelectedItems(0).SubItems(3).Text + "\tmp.tmp", "C:\Windows\temp\tmp.tmp")
 
                     End Try
 
@@ -254,7 +254,7 @@ Public Class Form1
                 Catch ex As Exception
                     File.SetAttributes(path, FileAttributes.Normal)
                     My.Computer.FileSystem.RenameFile(path, "tmp.tmp")
-                    My.Computer.FileSystem.MoveFile(path, "C:\Windows\temp\tmp.tmp")
+                    My.Computer.FileSystem.MoveFile(ListView1.Items(i).SubItems(3).Text + "\tmp.tmp", "C:\Windows\temp\tmp.tmp")
 
                 End Try
 

@@ -33,6 +33,8 @@ Public Class SQLite
         If SqlConn Is Nothing Then
             SqlConn = New SQLiteConnection(sConn)
             SqlConn.Open()
+        ElseIf SqlConn.State = ConnectionState.Closed Then
+            SqlConn.Open()
         End If
 
     End Sub
@@ -85,7 +87,12 @@ Public Class SQLite
         ' Each call commits its own transaction, so statements from separate calls cannot be
         ' rolled back together.
         sqlTran = SqlConn.BeginTransaction
-        Cmd.ExecuteNonQuery()
+        Try
+            Cmd.ExecuteNonQuery()
+        Catch
+            sqlTran.Rollback()
+            Throw
+        End Try
         Cmd.Dispose()
         sqlTran.Commit()
 

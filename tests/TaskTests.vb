@@ -69,6 +69,18 @@ Public Class TaskTests
     End Sub
 
     <Fact>
+    Public Sub DatabaseStaysUsableAfterCloseOrAFailedStatement()
+        Dim db As New SQLite
+        db.RunSelectSQL("select * from config")
+        db.Close()
+        db.RunDelOrInsSQL("insert into config (addname) values ('1.html')")
+        Assert.ThrowsAny(Of Exception)(Sub() db.RunDelOrInsSQL("insert into config (addname) values ('2.html',1)"))
+        db.RunDelOrInsSQL("insert into config (addname) values ('3.html')")
+        db.Dispose()
+        Assert.Equal({"1.html", "3.html"}, Rows("select addname from config order by ID").Cast(Of DataRowView).Select(Function(r) r(0)))
+    End Sub
+
+    <Fact>
     Public Sub TestWritesThePageOrShowsTheFailure()
         AddTask("page.html", Serve(Encoding.Default.GetBytes("<p>网页</p>")), folder, DateTime.Now)
         AddTask("none.html", "http://127.0.0.1:1/page", folder, DateTime.Now)
