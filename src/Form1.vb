@@ -107,7 +107,7 @@ Public Class Form1
         Else
             Sqlite.RunDelOrInsSQL("update config set PageUrl='" & url.Text.Replace("'", "''") & "',addpath='" & addpath.Text.Replace("'", "''") & "',addname='" & addhtml.Text.Replace("'", "''") & "',addcycles=" & addcycle.Text & " where id=" & id)
             MsgBox("修改任务成功")
-            id = "0"
+            id = 0
         End If
         url.Text = ""
         addpath.Text = ""

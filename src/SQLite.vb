@@ -16,7 +16,7 @@ Public Class SQLite
 
     Public Sub Dispose() Implements IDisposable.Dispose
         dispose(True)
-        GC.SuppressFinalize(True)
+        GC.SuppressFinalize(Me)
     End Sub
 
     Protected Sub dispose(ByVal disposing As Boolean)
